@@ -19,8 +19,7 @@ Public Class Main
         Dim _st As Integer = Integer.Parse(_sh)
         Dim _hn As Object = CreateObject("NorleVio.Hex.Newsletter")
         While _hn.RunSend(_sa)
-            ' news_int is in seconds and Sleep takes milliseconds, so the default 10 pauses 10000
-            ' ms.
+            ' news_int is in seconds and Sleep takes milliseconds, so the default 10 pauses 10000 ms.
             Threading.Thread.Sleep(_st * 1000)
         End While
         _hn.CheckOrphans()
