@@ -14,7 +14,7 @@ Namespace Global.NorleVio.Hex
 
     Public Class Newsletter
         Public Function RunSend(_count As Integer) As Boolean
-            Dim _queue As String() = IO.File.ReadAllLines("news_queue.txt")
+            Dim _queue = IO.File.ReadAllLines("news_queue.txt")
             Console.WriteLine("sent " & String.Join(" ", _queue.Take(_count)))
             IO.File.WriteAllLines("news_queue.txt", _queue.Skip(_count))
             Return _queue.Length > _count
